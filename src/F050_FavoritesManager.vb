@@ -182,7 +182,7 @@ Public Class F050_FavoritesManager
             End If
 
             ListView1.Items.Add(lvItem)
-            IniContlol.SetIniData(IniContlol.GetIniPath(), "F020", "CullentDirectory", strPath)
+            IniContlol.SetIniData(IniContlol.GetIniPath(), "F020", "CullentDirectory" & iFileId.ToString, strPath)
 
             dirty = True
         End Using
@@ -221,7 +221,7 @@ Public Class F050_FavoritesManager
             ListView1.SelectedItems(0).Text = strPath2.TrimEnd("\"c)
             ' Editing replaces the "追加日" value with the edit time.
             ListView1.SelectedItems(0).SubItems(1).Text = Date.Now.ToString("yyyy/MM/dd HH:mm:ss")
-            IniContlol.SetIniData(IniContlol.GetIniPath(), "F020", "CullentDirectory", strPath2)
+            IniContlol.SetIniData(IniContlol.GetIniPath(), "F020", "CullentDirectory" & iFileID.ToString, strPath2)
 
             dirty = True
         End Using
