@@ -119,7 +119,7 @@ Public Class F990_About
 		Dim av As New List(Of String)
 
 		av.Clear()
-		Const s = "Magick.Net*.dll"
+		Const s = "Magick.NET*.dll"
 		' Searches the working directory, not the executable folder. If nothing matches, the list
 		' stays empty.
 		av.AddRange(IO.Directory.EnumerateFiles(Environment.CurrentDirectory, s, IO.SearchOption.TopDirectoryOnly))
