@@ -2,9 +2,9 @@ Imports ImageMagick
 
 Public Module Common
     ''' <summary>
-    ''' The encoding of the favorites files and the ini.
+    ''' The encoding of the favorites files and the ini: UTF-8 without a byte order mark.
     ''' </summary>
-    Public ReadOnly enc As Text.Encoding = Text.Encoding.UTF8
+    Public ReadOnly enc As Text.Encoding = New Text.UTF8Encoding(False)
 
     ''' <summary>
     ''' The path if it is an existing folder, else the fallback.

@@ -78,6 +78,9 @@ Public Class F030_Convert
         Me.Icon = Icon.ExtractAssociatedIcon(Process.GetCurrentProcess.MainModule.FileName)
         ' Esc triggers the same cancel as the button.
         Me.CancelButton = btCancel
+        ' Setting CancelButton gives the button DialogResult.Cancel, which would end ShowDialog at
+        ' once; the run hides and closes this form itself when it stops.
+        btCancel.DialogResult = DialogResult.None
         With ProgressBar1
             .Maximum = 100
             .Minimum = 0
