@@ -28,8 +28,9 @@ Public Class FileWatcher1
     Private Sub onChanged(sender As Object, e As FileSystemEventArgs)
         ' Only the two favorites files count; the ini beside them changes too.
         If e.FullPath <> FaboritesAccess.getFavoritesPath(1) AndAlso e.FullPath <> FaboritesAccess.getFavoritesPath(2) Then Exit Sub
-        If form.dirty OrElse Not form.IsHandleCreated Then Exit Sub
+        If Not form.IsHandleCreated Then Exit Sub
         Try
+            ' dirty is read on the UI thread, where the manager changes it.
             form.BeginInvoke(New MethodInvoker(Sub() If Not form.dirty Then form.loadFaborite()))
         Catch ex As InvalidOperationException
             ' The form closed between the check and the call.
