@@ -8,8 +8,6 @@ Imports Microsoft.VisualBasic.ApplicationServices
 Public Class JobTests
     Inherits UiTest
 
-    Private Const favoriteDate As String = "2025/01/02 03:04:05"
-
     <Fact>
     Public Sub StartOpensTheMainWindowWithTheFavorites()
         WriteFavorites(1, "/in/a")

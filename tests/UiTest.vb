@@ -33,8 +33,10 @@ Public MustInherit Class UiTest
         Directory.Delete(work, True)
     End Sub
 
+    Protected Const favoriteDate As String = "2025/01/02 03:04:05"
+
     Protected Shared Sub WriteFavorites(id As Integer, ParamArray paths As String())
-        File.WriteAllLines(FaboritesAccess.getFavoritesPath(id), paths.Select(Function(p) p & vbTab & "2025/01/02 03:04:05"))
+        File.WriteAllLines(FaboritesAccess.getFavoritesPath(id), paths.Select(Function(p) p & vbTab & favoriteDate))
     End Sub
 
     Protected Function MakeFolder(name As String) As String
