@@ -24,10 +24,11 @@ Public Class F010_Main
 
     Private Sub fillFolderList(box As ComboBox, id As Integer)
         Dim text As String = box.Text
+        Dim favorites As String = FaboritesAccess.getFavoritesPath(id)
         box.Items.Clear()
-        If IO.File.Exists(FaboritesAccess.getFavoritesPath(id)) Then
+        If IO.File.Exists(favorites) Then
             ' Each line is "path<TAB>date", as F050 writes it.
-            For Each line As String In IO.File.ReadAllLines(FaboritesAccess.getFavoritesPath(id), enc)
+            For Each line As String In IO.File.ReadAllLines(favorites, enc)
                 box.Items.Add(line.Split(vbTab)(0))
             Next
         End If
