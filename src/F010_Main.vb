@@ -45,8 +45,8 @@ Public Class F010_Main
         If Not IO.Directory.Exists(path) Then Exit Sub
         Using dialog1 As New F020_Selecter
             dialog1.txPath1.Text = path
-            dialog1.ShowDialog(Me)
-            ' Cancel leaves every choice unchecked.
+            ' Only OK sets the path; Cancel, the title-bar close button and Alt+F4 return Cancel.
+            If dialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             If dialog1.chInput.Checked OrElse dialog1.chBoth.Checked Then cbInput.Text = path
             If dialog1.chOutput.Checked OrElse dialog1.chBoth.Checked Then cbOutput.Text = path
         End Using

@@ -42,11 +42,12 @@ Public Class F020_Selecter
     End Sub
 
     Private Sub btAccept_Click(sender As Object, e As EventArgs) Handles btAccept.Click
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 
     Private Sub btCancel_Click(sender As Object, e As EventArgs) Handles btCancel.Click
-        ' Leaving every choice unchecked is what tells cancel apart from OK.
+        ' Every choice is left unchecked as well; only OK returns DialogResult.OK to the caller.
         Me.chInput.Checked = False
         Me.chOutput.Checked = False
         Me.chBoth.Checked = False

@@ -25,14 +25,17 @@ Public Class JobTests
     <Fact>
     Public Sub DroppedFolderGoesWhereTheSelecterSays()
         Dim results As New List(Of String)
-        For Each choice As String In {"入力", "出力", "入出力（両方）", "Cancel"}
+        For Each choice As String In {"入力", "出力", "入出力（両方）", "Cancel", "Close"}
             Dim shown As String = Nothing
             Using main As New F010_Main, dialogs As New DialogHandler(
                 Sub(f)
                     Dim selecter As F020_Selecter = CType(f, F020_Selecter)
                     shown = selecter.txPath1.Text
                     Dim radio As RadioButton = {selecter.chInput, selecter.chOutput, selecter.chBoth}.FirstOrDefault(Function(r) r.Text = choice)
-                    If radio Is Nothing Then
+                    If choice = "Close" Then
+                        ' What the title-bar close button and Alt+F4 do.
+                        selecter.Close()
+                    ElseIf radio Is Nothing Then
                         selecter.btCancel.PerformClick()
                     Else
                         radio.Checked = True
@@ -47,7 +50,7 @@ Public Class JobTests
                 results.Add($"{main.cbInput.Text = work} {main.cbOutput.Text = work}")
             End Using
         Next
-        Assert.Equal({"True False", "False True", "True True", "False False"}, results)
+        Assert.Equal({"True False", "False True", "True True", "False False", "False False"}, results)
     End Sub
 
     <Fact>
