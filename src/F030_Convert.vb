@@ -117,7 +117,9 @@ Public Class F030_Convert
                 image1.Format = imageFormat
                 image1.Quality = quality
                 image1.Density = density
-                Dim x As String = IO.Path.Combine(outDir, $"{IO.Path.GetFileNameWithoutExtension(filePath)}.{getImageExtension(imageFormat)}")
+                Dim name As String = IO.Path.GetFileNameWithoutExtension(filePath)
+                If files.Count(Function(f) String.Equals(IO.Path.GetFileNameWithoutExtension(f), name, StringComparison.OrdinalIgnoreCase)) > 1 Then name = IO.Path.GetFileName(filePath)
+                Dim x As String = IO.Path.Combine(outDir, $"{name}.{getImageExtension(imageFormat)}")
                 image1.Write(x)
             End Using
             Me.Invoke(Sub()
@@ -182,8 +184,11 @@ Public Class F030_Convert
                                                                              image1.Quality = quality
                                                                              image1.Density = density
                                                                              ' Sources sharing a base name, e.g. a.png and a.bmp,
-                                                                             ' map to the same output path.
-                                                                             Dim x As String = IO.Path.Combine(outDir, $"{IO.Path.GetFileNameWithoutExtension(filePath)}.{getImageExtension(imageFormat)}")
+                                                                             ' keep their extension (a.png.jpg, a.bmp.jpg), so
+                                                                             ' neither overwrites the other.
+                                                                             Dim name As String = IO.Path.GetFileNameWithoutExtension(filePath)
+                                                                             If files.Count(Function(f) String.Equals(IO.Path.GetFileNameWithoutExtension(f), name, StringComparison.OrdinalIgnoreCase)) > 1 Then name = IO.Path.GetFileName(filePath)
+                                                                             Dim x As String = IO.Path.Combine(outDir, $"{name}.{getImageExtension(imageFormat)}")
                                                                              image1.Write(x)
                                                                          End Using
                                                                          ' The ProgressBar may only be touched on the UI

@@ -58,6 +58,7 @@ Public Class JobTests
         Dim input As String = MakeFolder("in")
         MakeImage(input, "a.png", 40, 30)
         MakeImage(input, "b.gif", 20, 10)
+        MakeImage(input, "b.bmp", 20, 10)
         Dim output As String = Path.Combine(work, "out")
         Using main As New F010_Main, dialogs As New DialogHandler()
             main.Show()
@@ -69,7 +70,7 @@ Public Class JobTests
             main.btConvert.PerformClick()
             Assert.Equal({"処理が完了しました。" & vbLf & "出力フォルダを開きますか？"}, dialogs.Messages)
         End Using
-        Assert.Equal({"a.jpg", "b.jpg"}, Directory.GetFiles(output).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+        Assert.Equal({"a.jpg", "b.bmp.jpg", "b.gif.jpg"}, Directory.GetFiles(output).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
         Using image As New MagickImage(Path.Combine(output, "a.jpg"))
             Assert.Equal($"Jpeg 30x40 150", $"{image.Format} {image.Width}x{image.Height} {image.Density.X}")
         End Using
