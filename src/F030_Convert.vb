@@ -23,10 +23,11 @@ Public Class F030_Convert
 
     Private Sub PicArrow_Paint(sender As Object, e As PaintEventArgs) Handles PicArrow.Paint
         Dim g As Graphics = e.Graphics
-        Dim pen As New Pen(Color.Blue, 10)
-        pen.DashStyle = Drawing2D.DashStyle.Dash
-        ' Starts 10 px in and, with the reset at Width - 20, stops 10 px short of the right edge.
-        g.DrawLine(pen, 10, PicArrow.Height \ 2, 10 + currentLength, PicArrow.Height \ 2)
+        Using pen As New Pen(Color.Blue, 10)
+            pen.DashStyle = Drawing2D.DashStyle.Dash
+            ' Starts 10 px in and, with the reset at Width - 20, stops 10 px short of the right edge.
+            g.DrawLine(pen, 10, PicArrow.Height \ 2, 10 + currentLength, PicArrow.Height \ 2)
+        End Using
     End Sub
 
     Private Sub timer1_Tick(sender As Object, e As EventArgs) Handles timer1.Tick
