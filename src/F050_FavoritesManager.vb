@@ -63,6 +63,7 @@ Public Class F050_FavoritesManager
             If MsgBox("設定を保存せずに終了します。", MsgBoxStyle.OkCancel Or MsgBoxStyle.Information) = MsgBoxResult.Cancel Then
                 'FormClosingEventArgsの*Cancel*プロパティをTrueにすると、フォームは閉じられない
                 e.Cancel = True
+                fw1.startWatcher(Me)
                 Return
             End If
         End If
@@ -316,15 +317,15 @@ Public Class F050_FavoritesManager
 
         For i As Integer = 0 To 1
             ' Each file is fully overwritten. A group with no items leaves an empty file.
-            Dim sw As New StreamWriter(lists(i), False, enc)
+            Using sw As New StreamWriter(lists(i), False, enc)
 
-            For Each x As ListViewItem In ListView1.Items
-                If x.Group.Header = group_header(i) Then
-                    ' This is the same tab-separated format that loadFaborite reads.
-                    sw.WriteLine(Join({x.Text, x.SubItems(1).Text}, vbTab))
-                End If
-            Next
-            sw.Close()
+                For Each x As ListViewItem In ListView1.Items
+                    If x.Group.Header = group_header(i) Then
+                        ' This is the same tab-separated format that loadFaborite reads.
+                        sw.WriteLine(Join({x.Text, x.SubItems(1).Text}, vbTab))
+                    End If
+                Next
+            End Using
         Next
 
         ' The flag is cleared before Close so FormClosing closes without asking again.
