@@ -156,12 +156,18 @@ Public Class F040_ErrorReport
         BtOutput.Enabled = False
 
         'ファイルの出力
-        Dim outputFile As StreamWriter = New StreamWriter(defaultPath)
-        ' StreamWriter(path) replaces any existing file at the chosen path.
-        outputFile.Write(htmlString)
-        outputFile.Close()
-
-        BtOutput.Enabled = True
+        Try
+            Using outputFile As StreamWriter = New StreamWriter(defaultPath)
+                ' StreamWriter(path) replaces any existing file at the chosen path.
+                outputFile.Write(htmlString)
+            End Using
+        Catch ex As Exception
+            '書き込めなければ、メッセージを表示して終わる
+            MsgBox(ex.Message, vbExclamation + vbOKOnly, Me.Name)
+            Exit Sub
+        Finally
+            BtOutput.Enabled = True
+        End Try
 
         MsgBox("エラーレポートの出力が完了しました。" & vbLf & defaultPath, vbInformation + vbOKOnly, Me.Name)
 
