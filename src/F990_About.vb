@@ -120,9 +120,8 @@ Public Class F990_About
 
 		av.Clear()
 		Const s = "Magick.NET*.dll"
-		' Searches the working directory, not the executable folder. If nothing matches, the list
-		' stays empty.
-		av.AddRange(IO.Directory.EnumerateFiles(Environment.CurrentDirectory, s, IO.SearchOption.TopDirectoryOnly))
+		' Searches the executable's folder. If nothing matches, the list stays empty.
+		av.AddRange(IO.Directory.EnumerateFiles(My.Application.Info.DirectoryPath, s, IO.SearchOption.TopDirectoryOnly))
 		av.Sort()
 
 		For Each item As String In av
