@@ -118,14 +118,11 @@ Public Class F990_About
 
 		Dim av As New List(Of String)
 
-		av.Clear()
-		Const s = "Magick.NET*.dll"
 		' Searches the executable's folder. If nothing matches, the list stays empty.
-		av.AddRange(IO.Directory.EnumerateFiles(My.Application.Info.DirectoryPath, s, IO.SearchOption.TopDirectoryOnly))
+		av.AddRange(IO.Directory.EnumerateFiles(My.Application.Info.DirectoryPath, "Magick.NET*.dll", IO.SearchOption.TopDirectoryOnly))
 		av.Sort()
 
-		For Each item As String In av
-			Dim file As String = item
+		For Each file As String In av
 			Dim info As Diagnostics.FileVersionInfo = Diagnostics.FileVersionInfo.GetVersionInfo(file)
 
 			ListView1.Items.Add(New ListViewItem(New String() {
@@ -149,9 +146,8 @@ Public Class F990_About
 		LinkLabel1.LinkVisited = True
 
 		'WebページをOSで開く
-		Dim url As String = myUrl0
 		' .NET 8 defaults UseShellExecute to False, and a URL cannot start without the shell.
-		Dim psi As New ProcessStartInfo(url) With {.UseShellExecute = True}
+		Dim psi As New ProcessStartInfo(myUrl0) With {.UseShellExecute = True}
 		System.Diagnostics.Process.Start(psi)
 	End Sub
 
@@ -199,11 +195,9 @@ Public Class F990_About
 
 	Private Sub LinkLabel2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
 		'WebページをOSで開く
-		Dim web As String = myUrl1
-
 		Dim psi As ProcessStartInfo
 		psi = New ProcessStartInfo With {
-		 .FileName = web,
+		 .FileName = myUrl1,
 		 .UseShellExecute = True
 		}
 		System.Diagnostics.Process.Start(psi)
