@@ -12,7 +12,7 @@ Public Class F020_Selecter
         Dim ownTop = ownerForm.Top
         Dim ownLeft = ownerForm.Left
         Dim ownH = ownerForm.Height
-        Dim ownWitdh = ownerForm.Width
+        Dim ownWidth = ownerForm.Width
         Dim thisH = Me.Height
         Dim thisWidth = Me.Width
         Dim space As Integer = 15 'フォーム間の空間
@@ -25,7 +25,7 @@ Public Class F020_Selecter
         Else
             Me.Top = ownTop + ownH + (space * 0.75)
         End If
-        Me.Left = ownLeft + ((ownWitdh - thisWidth) / 2)
+        Me.Left = ownLeft + ((ownWidth - thisWidth) / 2)
         Me.Activate()
         Me.TopMost = True
         Me.Text = "パスの設定先を選択"

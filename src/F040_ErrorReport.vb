@@ -186,7 +186,7 @@ Public Class F040_ErrorReport
     End Sub
 
     'リストビューの内容をHTMLテーブル文字列に変換する
-    Function ListViewToHtmlTable(listView As ListView, titile As String) As String
+    Function ListViewToHtmlTable(listView As ListView, title As String) As String
         Dim sb As New StringBuilder()
 
         sb.AppendLine("<html>")
@@ -199,7 +199,7 @@ Public Class F040_ErrorReport
         sb.AppendLine("<title>エラーレポート</title>")
         sb.AppendLine("</head>")
         sb.AppendLine("<body>")
-        sb.AppendLine("<h1>" & titile & "</h1>")
+        sb.AppendLine("<h1>" & title & "</h1>")
 
         ' テーブル開始
         sb.AppendLine("<table>")

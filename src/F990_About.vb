@@ -29,7 +29,7 @@ Public Class F990_About
 		' ctrl0.Top, and with another owner type the cast throws.
 		Dim ctrl0 As Control = DirectCast(Me.Owner, F010_Main)
 
-		Dim desktokHeight As Integer = Screen.GetWorkingArea(Me).Height
+		Dim desktopHeight As Integer = Screen.GetWorkingArea(Me).Height
 
 		Dim y As Integer = ctrl0.Top
 		Dim x As Integer = ctrl0.Left
@@ -46,7 +46,7 @@ Public Class F990_About
 		' h=300, h2=500 on a 1040 px area gives 1415 > 1040, so Top = CInt(88.75) = 89.
 		Dim downsideY As Integer = y + h + h2 + marginTB
 
-		If desktokHeight < downsideY Then
+		If desktopHeight < downsideY Then
 			' 下にはみ出す場合
 			Me.Top = CInt(y - h2 - marginTB * 0.75)
 		Else
