@@ -9,7 +9,7 @@ Public Module Common
     ''' <summary>
     ''' The path if it is an existing folder, else the fallback.
     ''' </summary>
-    Public Function getValidlDir(path As String, fallback As String) As String
+    Public Function getValidDir(path As String, fallback As String) As String
         Return If(IO.Directory.Exists(path), path, fallback)
     End Function
 

@@ -91,7 +91,7 @@ Public Class F030_Convert
         PicFromIcon.Focus()
         ' Async Sub returns at its first Await, so Load finishes and the form paints while the
         ' conversion runs.
-        imageCombert()
+        imageConvert()
     End Sub
 
     Private Sub btCancel_Click(sender As Object, e As EventArgs) Handles btCancel.Click
@@ -138,7 +138,7 @@ Public Class F030_Convert
         End Try
     End Sub
 
-    Private Async Sub imageCombert()
+    Private Async Sub imageConvert()
         Dim canceled As Boolean = False
         ' Does nothing if the folder exists. It must run before any Write.
         IO.Directory.CreateDirectory(outDir)

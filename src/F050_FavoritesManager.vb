@@ -46,7 +46,7 @@ Public Class F050_FavoritesManager
         iniLoad()
         WinPos.LoadWinPos(Me)
 
-        loadFaborite()
+        loadFavorite()
         setEnabled()
 
         fw1 = New FileWatcher1
@@ -103,7 +103,7 @@ Public Class F050_FavoritesManager
         Next
     End Sub
 
-    Public Sub loadFaborite()
+    Public Sub loadFavorite()
         Dim lists As New List(Of String)
         Dim work As New List(Of String)
         Dim work2() As String
@@ -160,7 +160,7 @@ Public Class F050_FavoritesManager
                 .RootFolder = Environment.SpecialFolder.Desktop
                 ' TrimEnd and the added "\" leave exactly one trailing backslash, e.g. "C:\Pics\\"
                 ' becomes "C:\Pics\".
-                .SelectedPath = getValidlDir(strDir, "").TrimEnd("\"c) & "\"
+                .SelectedPath = getValidDir(strDir, "").TrimEnd("\"c) & "\"
                 ' The dialog repeats until a path not already in this group is chosen. Cancel
                 ' leaves the list unchanged.
                 Do
@@ -168,7 +168,7 @@ Public Class F050_FavoritesManager
                     strPath = .SelectedPath
                     If Not doubleCheck(strPath, iFileId) Then Exit Do
                     MsgBox("このパスは既に登録されています。", MsgBoxStyle.Critical)
-                    .SelectedPath = getValidlDir(strPath, "").TrimEnd("\"c) & "\"
+                    .SelectedPath = getValidDir(strPath, "").TrimEnd("\"c) & "\"
                 Loop
             End With
 
@@ -207,7 +207,7 @@ Public Class F050_FavoritesManager
         Using dlg As New System.Windows.Forms.FolderBrowserDialog()
             With dlg
                 .RootFolder = Environment.SpecialFolder.Desktop
-                .SelectedPath = getValidlDir(strPath1, strDir).TrimEnd("\"c) & "\"
+                .SelectedPath = getValidDir(strPath1, strDir).TrimEnd("\"c) & "\"
                 Do
                     If .ShowDialog(Me) <> DialogResult.OK Then Exit Sub
                     strPath2 = .SelectedPath
@@ -215,7 +215,7 @@ Public Class F050_FavoritesManager
                     ' again is reported as already registered.
                     If Not doubleCheck(strPath2, iFileID) Then Exit Do
                     MsgBox("このパスは既に登録されています。", MsgBoxStyle.Critical)
-                    .SelectedPath = getValidlDir(strPath2, "").TrimEnd("\"c) & "\"
+                    .SelectedPath = getValidDir(strPath2, "").TrimEnd("\"c) & "\"
                 Loop
             End With
 
@@ -321,7 +321,7 @@ Public Class F050_FavoritesManager
 
                 For Each x As ListViewItem In ListView1.Items
                     If x.Group.Header = group_header(i) Then
-                        ' This is the same tab-separated format that loadFaborite reads.
+                        ' This is the same tab-separated format that loadFavorite reads.
                         sw.WriteLine(Join({x.Text, x.SubItems(1).Text}, vbTab))
                     End If
                 Next

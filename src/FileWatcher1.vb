@@ -31,7 +31,7 @@ Public Class FileWatcher1
         If Not form.IsHandleCreated Then Exit Sub
         Try
             ' dirty is read on the UI thread, where the manager changes it.
-            form.BeginInvoke(New MethodInvoker(Sub() If Not form.dirty Then form.loadFaborite()))
+            form.BeginInvoke(New MethodInvoker(Sub() If Not form.dirty Then form.loadFavorite()))
         Catch ex As InvalidOperationException
             ' The form closed between the check and the call.
         End Try
