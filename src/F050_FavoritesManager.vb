@@ -1,7 +1,6 @@
 Option Explicit On
 Option Infer On
 Imports System.IO
-Imports System.Runtime.InteropServices
 
 Public Class F050_FavoritesManager
     Public dirty As Boolean = False
@@ -105,7 +104,6 @@ Public Class F050_FavoritesManager
 
     Public Sub loadFavorite()
         Dim lists As New List(Of String)
-        Dim work As New List(Of String)
         Dim work2() As String
 
         lists.Add(FaboritesAccess.getFavoritesPath(1))
@@ -305,12 +303,10 @@ Public Class F050_FavoritesManager
         Dim group_header As New List(Of String)
 
         'Ｆ１１０より
-        lists.Clear()
         lists.Add(FaboritesAccess.getFavoritesPath(1))
         lists.Add(FaboritesAccess.getFavoritesPath(2))
 
 
-        group_header.Clear()
         group_header.Add(group1.Header)
 
         group_header.Add(group2.Header)
