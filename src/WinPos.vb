@@ -8,8 +8,8 @@ Public Module WinPos
     ''' With nothing stored the form keeps its own position and size.
     ''' </summary>
     Public Sub LoadWinPos(form As Form)
-        Dim values(3) As Integer
-        For i As Integer = 0 To 3
+        Dim values(keys.Length - 1) As Integer
+        For i As Integer = 0 To keys.Length - 1
             If Not Integer.TryParse(IniContlol.GetIniData(IniContlol.GetIniPath(), form.Name, keys(i), ""), values(i)) Then Exit Sub
         Next
         form.StartPosition = FormStartPosition.Manual
@@ -18,7 +18,7 @@ Public Module WinPos
 
     Public Sub SaveWinPos(form As Form)
         Dim values As Integer() = {form.Left, form.Top, form.Width, form.Height}
-        For i As Integer = 0 To 3
+        For i As Integer = 0 To keys.Length - 1
             IniContlol.SetIniData(IniContlol.GetIniPath(), form.Name, keys(i), values(i).ToString())
         Next
     End Sub
