@@ -1,7 +1,7 @@
 Imports System.Reflection
 
 ''' <summary>
-''' The rules the jobs rest on: the ini, the folder lock, the favorites files and the main
+''' What the workflows rest on: the ini, the folder lock, the favorites files and the main
 ''' window's checks before a conversion.
 ''' </summary>
 Public Class RuleTests

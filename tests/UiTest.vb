@@ -73,7 +73,7 @@ Public MustInherit Class UiTest
 End Class
 
 ''' <summary>
-''' Answers the dialogs a job opens, from a timer on the test's UI thread: a message box is
+''' Answers the dialogs a workflow opens, from a timer on the test's UI thread: a message box is
 ''' answered with its first button (OK, Yes) and its text kept; each other modal form is handed
 ''' once to the test's action.
 ''' </summary>

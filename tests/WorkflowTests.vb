@@ -3,9 +3,9 @@ Imports System.Text.RegularExpressions
 Imports Microsoft.VisualBasic.ApplicationServices
 
 ''' <summary>
-''' One test a job, run from the main window as a user runs it.
+''' One test for each thing a user does, run from the main window as a user runs it.
 ''' </summary>
-Public Class JobTests
+Public Class WorkflowTests
     Inherits UiTest
 
     <Fact>
